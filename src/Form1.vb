@@ -1,0 +1,23 @@
+Public Class Form1
+    Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If TextBox1.Text = "CHANGE_ME_PASSWORD" Then
+            getAPI()
+        Else
+            MsgBox("error")
+        End If
+    End Sub
+
+    Sub getAPI()
+        Dim client As New System.Net.Http.HttpClient
+
+        Try
+            ' Blocks until the reply arrives; error status codes also land here, not in Catch.
+            Dim result As System.Net.Http.HttpResponseMessage = client.
+            GetAsync("http://localhost:" & txPort.Text & "/token/YOUR_ACCESS_TOKEN").Result
+            MsgBox(result.ToString)
+        Catch ex As Exception
+            ' Failures come wrapped in an AggregateException.
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+End Class
