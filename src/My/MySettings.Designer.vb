@@ -34,4 +34,13 @@ Namespace My
         End Property
     End Class
 
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+        Friend ReadOnly Property Settings() As Global.TokenSetting.My.MySettings
+            Get
+                Return Global.TokenSetting.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+
 End Namespace
