@@ -8,16 +8,17 @@ Public Class Form1
     End Sub
 
     Sub getAPI()
-        Dim client As New System.Net.Http.HttpClient
+        Using client As New System.Net.Http.HttpClient
 
-        Try
-            ' Blocks until the reply arrives; error status codes also land here, not in Catch.
-            Dim result As System.Net.Http.HttpResponseMessage = client.
-            GetAsync("http://localhost:" & txPort.Text & "/token/YOUR_ACCESS_TOKEN").Result
-            MsgBox(result.ToString)
-        Catch ex As Exception
-            ' Failures come wrapped in an AggregateException.
-            MsgBox(ex.Message)
-        End Try
+            Try
+                ' Blocks until the reply arrives; error status codes also land here, not in Catch.
+                Dim result As System.Net.Http.HttpResponseMessage = client.
+                GetAsync("http://localhost:" & txPort.Text & "/token/YOUR_ACCESS_TOKEN").Result
+                MsgBox(result.ToString)
+            Catch ex As Exception
+                ' Failures come wrapped in an AggregateException.
+                MsgBox(ex.Message)
+            End Try
+        End Using
     End Sub
 End Class
