@@ -22,29 +22,29 @@ Partial Class Form1
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Button1 = New System.Windows.Forms.Button()
-        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.btSetToken = New System.Windows.Forms.Button()
+        Me.txPassword = New System.Windows.Forms.TextBox()
         Me.txPort = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
         '
-        'Button1
+        'btSetToken
         '
-        Me.Button1.Location = New System.Drawing.Point(148, 137)
-        Me.Button1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(432, 119)
-        Me.Button1.TabIndex = 0
-        Me.Button1.Text = "Set Token"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btSetToken.Location = New System.Drawing.Point(148, 137)
+        Me.btSetToken.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.btSetToken.Name = "btSetToken"
+        Me.btSetToken.Size = New System.Drawing.Size(432, 119)
+        Me.btSetToken.TabIndex = 0
+        Me.btSetToken.Text = "Set Token"
+        Me.btSetToken.UseVisualStyleBackColor = True
         '
-        'TextBox1
+        'txPassword
         '
-        Me.TextBox1.Location = New System.Drawing.Point(124, 67)
-        Me.TextBox1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.TextBox1.Size = New System.Drawing.Size(460, 31)
-        Me.TextBox1.TabIndex = 1
+        Me.txPassword.Location = New System.Drawing.Point(124, 67)
+        Me.txPassword.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txPassword.Name = "txPassword"
+        Me.txPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.txPassword.Size = New System.Drawing.Size(460, 31)
+        Me.txPassword.TabIndex = 1
         '
         'txPort
         '
@@ -61,8 +61,8 @@ Partial Class Form1
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(780, 367)
         Me.Controls.Add(Me.txPort)
-        Me.Controls.Add(Me.TextBox1)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.txPassword)
+        Me.Controls.Add(Me.btSetToken)
         Me.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.Name = "Form1"
         Me.Text = "Set Token"
@@ -71,7 +71,7 @@ Partial Class Form1
 
     End Sub
 
-    Friend WithEvents Button1 As Button
-    Friend WithEvents TextBox1 As TextBox
+    Friend WithEvents btSetToken As Button
+    Friend WithEvents txPassword As TextBox
     Friend WithEvents txPort As TextBox
 End Class

@@ -1,6 +1,6 @@
 Public Class Form1
-    Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If TextBox1.Text = "CHANGE_ME_PASSWORD" Then
+    Sub btSetToken_Click(sender As Object, e As EventArgs) Handles btSetToken.Click
+        If txPassword.Text = "CHANGE_ME_PASSWORD" Then
             getAPI()
         Else
             MsgBox("error")

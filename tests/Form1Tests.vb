@@ -20,8 +20,8 @@ Public Class Form1Tests
 
     Private Shared Function Click(form As TokenSetting.Form1, port As Integer, password As String) As List(Of String)
         form.Controls("txPort").Text = port
-        form.Controls("TextBox1").Text = password
-        Return Shown(form, AddressOf CType(form.Controls("Button1"), Button).PerformClick)
+        form.Controls("txPassword").Text = password
+        Return Shown(form, AddressOf CType(form.Controls("btSetToken"), Button).PerformClick)
     End Function
 
     Private Shared Function FreePort() As Integer
