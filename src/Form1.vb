@@ -9,12 +9,9 @@ Public Class Form1
 
     Sub getAPI()
         Using client As New System.Net.Http.HttpClient
-
             Try
                 ' Blocks until the reply arrives; error status codes also land here, not in Catch.
-                Dim result As System.Net.Http.HttpResponseMessage = client.
-                GetAsync("http://localhost:" & txPort.Text & "/token/YOUR_ACCESS_TOKEN").Result
-                MsgBox(result.ToString)
+                MsgBox(client.GetAsync("http://localhost:" & txPort.Text & "/token/YOUR_ACCESS_TOKEN").Result.ToString)
             Catch ex As Exception
                 ' Failures come wrapped in an AggregateException.
                 MsgBox(ex.Message)
